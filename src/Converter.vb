@@ -18,7 +18,7 @@ Public Class Converter
     ''' </summary>
     Public ExtTempFile As String = "resources.tmp"
     Private Progress As UInt32 = 0
-    Private ResListPath As ArrayList
+    Private ResListPath As New ArrayList
 
     Private Sub OK_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Me.DialogResult = DialogResult.OK

@@ -194,10 +194,7 @@ Public Class MainFrm
                     System.IO.File.Copy(fExport.ExtTempFile, fSaveDlg.FileName & ".RES")
 
                     Dim fModuleName As String = SplitNameFromPath(fSaveDlg.FileName)
-                    ' Drops the last five characters of the name, so a 9-character name keeps its
-                    ' first 4. A name shorter than five characters throws, and the catch reports
-                    ' it.
-                    fModuleName = "unit " & fModuleName.Substring(0, fModuleName.Length - 5) & ";   " 'a small lazy hack and bug... but it's working
+                    fModuleName = "unit " & fModuleName & ";   "
 
                     fExport.cReportHeaderFile.Insert(0, fModuleName)
 
