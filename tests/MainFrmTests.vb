@@ -27,7 +27,6 @@ Public Class MainFrmTests
         Assert.True(item.Initialized)
         Assert.Equal(path, item.ImagePath)
         Assert.Equal({"wide.png", "4", "3", path}, item.SubItems.Cast(Of Windows.Forms.ListViewItem.ListViewSubItem).Select(Function(s) s.Text))
-        ' The file is not held open.
         File.Delete(path)
     End Sub
 
