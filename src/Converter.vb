@@ -26,8 +26,7 @@ Public Class Converter
     End Sub
 
     Private Sub Cancel_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Cancel_Button.Click
-        BW.Close()
-        FS.Close()
+        BackgroundWorker1.CancelAsync()
         Me.DialogResult = DialogResult.Cancel
         Me.Close()
     End Sub
@@ -66,6 +65,7 @@ Public Class Converter
 
     Private Sub BackgroundWorker1_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker1.DoWork
         RunConvert()
+        e.Cancel = BackgroundWorker1.CancellationPending
     End Sub
     Private Sub BackgroundWorker1_ProgressChanged(ByVal sender As Object, ByVal e As System.ComponentModel.ProgressChangedEventArgs) Handles BackgroundWorker1.ProgressChanged
         ' ProgressPercentage carries the count of finished images, not a percentage; 3 of 4 shows
@@ -76,7 +76,7 @@ Public Class Converter
     Private Sub BackgroundWorker1_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker1.RunWorkerCompleted
         BW.Close()
         FS.Close()
-        Me.DialogResult = DialogResult.OK
+        Me.DialogResult = If(e.Cancelled, DialogResult.Cancel, DialogResult.OK)
         Me.Close()
     End Sub
 
@@ -105,6 +105,7 @@ Public Class Converter
         cImgPointer = 3
         Try
             For i As Integer = 0 To ResListPath.Count - 1
+                If BackgroundWorker1.CancellationPending Then Exit For
                 Dim filePath As String = ResListPath.Item(i).ToString
                 ' Missing files are skipped: they get no constant, add no bytes and take no
                 ' progress step.
@@ -119,8 +120,7 @@ Public Class Converter
             If File.Exists(ExtTempFile) Then
                 File.Delete(ExtTempFile)
             End If
-            Me.DialogResult = DialogResult.Cancel
-            Me.Close()
+            BackgroundWorker1.CancelAsync()
         Finally
             ' This runs after a failure too; only Basic and Pascal headers get closing lines.
             Select Case cOutputCode
@@ -155,6 +155,7 @@ Public Class Converter
                 cReportHeaderFile.Append("//Width " + bmp.Width.ToString + "px; Height " + bmp.Height.ToString + "px" + vbNewLine)
                 cReportHeaderFile.Append("const  " + Filename.Substring(0, Filename.Length - 4) + "_bmp : dword = 0x" + cImgPointer.ToString("X8") + ";" + vbNewLine)
         End Select
+        bmp.Dispose()
 
         For i As UInt32 = 0 To imgbuffer.Length - 1
             BW.Write(imgbuffer(i))

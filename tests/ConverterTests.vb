@@ -1,4 +1,5 @@
 Imports Img2Ext
+Imports System.Windows.Forms
 
 Public Class ConverterTests
 
@@ -14,6 +15,49 @@ Public Class ConverterTests
             list.Items.Add(New ImageItem(path)).Checked = True
         Next
     End Sub
+
+    Private Shared SaveAs As String
+    Private Shared Boxes As New List(Of Form)
+
+    ''' <summary>
+    ''' Runs a step with a user at hand: a save dialog gets SaveAs and Save, and each message box
+    ''' is kept in Boxes and closed. Returns once the converter's worker, if given, has ended.
+    ''' </summary>
+    Private Shared Sub AsAUser(ByVal Run As Action, Optional ByVal Worker As System.ComponentModel.BackgroundWorker = Nothing)
+        Boxes.Clear()
+        Using answer As New Timer With {.Interval = 100}
+            AddHandler answer.Tick, AddressOf AnswerDialogs
+            answer.Start()
+            Run()
+            While Worker IsNot Nothing AndAlso Worker.IsBusy
+                Application.DoEvents()
+            End While
+        End Using
+    End Sub
+
+    Private Shared Sub AnswerDialogs(ByVal sender As Object, ByVal e As EventArgs)
+        For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray()
+            If f.GetType.Assembly IsNot GetType(Form).Assembly OrElse Boxes.Contains(f) Then Continue For
+            Dim controls As List(Of Control) = Descendants(f)
+            Dim save As Button = controls.OfType(Of Button).FirstOrDefault(Function(b) b.Text = "Save")
+            If save Is Nothing Then
+                Boxes.Add(f)
+                f.BeginInvoke(New MethodInvoker(AddressOf f.Close))
+            Else
+                controls.OfType(Of ComboBox).First(Function(c) c.Text = "ExtFile").Text = SaveAs
+                save.PerformClick()
+            End If
+        Next
+    End Sub
+
+    Private Shared Function Descendants(ByVal Parent As Control) As List(Of Control)
+        Dim all As New List(Of Control)
+        For Each c As Control In Parent.Controls
+            all.Add(c)
+            all.AddRange(Descendants(c))
+        Next
+        Return all
+    End Function
 
     <Theory>
     <InlineData(Converter.OutputCode.MikroC, "const unsigned long img0_bmp = 0x00000003;", "const unsigned long img1_bmp = 0x00000199;", "//External resources")>
@@ -50,6 +94,37 @@ Public Class ConverterTests
         ListImages(New Bitmap(1, 1))
         Img2Ext.My.MyProject.Forms.MainFrm.ListView1.Items(0).Checked = False
         Assert.Equal(Windows.Forms.DialogResult.Cancel, New Converter(Converter.OutputCode.MikroC).ShowDialog())
+    End Sub
+
+    <Fact>
+    Public Sub PascalExportNamesTheUnitAfterTheSavedFile()
+        ListImages(New Bitmap(1, 1))
+        SaveAs = IO.Path.Combine(IO.Path.GetTempPath(), "Img")
+        File.Delete(SaveAs & ".RES")
+        AsAUser(Sub() Img2Ext.My.MyProject.Forms.MainFrm.MikroPascalToolStripMenuItem.PerformClick())
+        Assert.Empty(Boxes)
+        Assert.StartsWith("unit Img;", File.ReadAllText(SaveAs & ".mpas"))
+    End Sub
+
+    <Fact>
+    Public Sub CancelStopsTheWorkerWithoutAnError()
+        ListImages(New Bitmap(1, 1), New Bitmap(2000, 2000))
+        Dim fExport As New Converter(Converter.OutputCode.MikroC)
+        AddHandler fExport.BackgroundWorker1.ProgressChanged, Sub() fExport.Cancel_Button.PerformClick()
+        AsAUser(Sub() Assert.Equal(DialogResult.Cancel, fExport.ShowDialog()), fExport.BackgroundWorker1)
+        Assert.Empty(Boxes)
+        Assert.Equal(DialogResult.Cancel, fExport.DialogResult)
+    End Sub
+
+    <Fact>
+    Public Sub AnImageThatCannotBeReadEndsAsCancelAfterTheError()
+        ListImages(New Bitmap(1, 1))
+        File.WriteAllText(IO.Path.Combine(IO.Path.GetTempPath(), "img0.png"), "not an image")
+        Dim fExport As New Converter(Converter.OutputCode.MikroC)
+        AsAUser(Sub() fExport.ShowDialog(), fExport.BackgroundWorker1)
+        Assert.Single(Boxes)
+        Assert.Equal(DialogResult.Cancel, fExport.DialogResult)
+        Assert.False(File.Exists(fExport.ExtTempFile))
     End Sub
 
     <Fact>
