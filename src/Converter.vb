@@ -183,10 +183,10 @@ Public Class Converter
         ' Header layout: two fixed bytes, then height and width, each low byte first.
         imgBuffer(0) = 0
         imgBuffer(1) = 16
-        imgBuffer(2) = CInt(sBmp.Height And 255)
-        imgBuffer(3) = CInt(sBmp.Height >> 8 And 65535)
-        imgBuffer(4) = CInt(sBmp.Width) And 255
-        imgBuffer(5) = CInt(sBmp.Width >> 8) And 255
+        imgBuffer(2) = sBmp.Height And 255
+        imgBuffer(3) = sBmp.Height >> 8 And 65535
+        imgBuffer(4) = sBmp.Width And 255
+        imgBuffer(5) = sBmp.Width >> 8 And 255
         ' The counter is raised before each write, so the first pixel lands at index 6, right
         ' after the header.
         Dim counter As UInt32 = 5
@@ -197,9 +197,9 @@ Public Class Converter
                 color = Functions.ARGBTo565ColorV3(sBmp.GetPixel(x, y).ToArgb)
                 counter += 1
                 ' Each 16-bit colour is stored low byte first.
-                imgBuffer(counter) = CInt(color And 255)
+                imgBuffer(counter) = color And 255
                 counter += 1
-                imgBuffer(counter) = CInt(color >> 8) And 255
+                imgBuffer(counter) = color >> 8 And 255
             Next
         Next
         Return imgBuffer
