@@ -146,7 +146,7 @@ Public Class MainFrm
                     System.IO.File.Copy(fExport.ExtTempFile, fSaveDlg.FileName & ".RES")
 
                     Dim fModuleName As String = SplitNameFromPath(fSaveDlg.FileName)
-                    fModuleName = "module " & fModuleName.Substring(0, fModuleName.Length) & "   " 'a small lazy hack and bug... but it's working
+                    fModuleName = "module " & fModuleName & "   " 'a small lazy hack and bug... but it's working
 
                     fExport.cReportHeaderFile.Insert(0, fModuleName)
 
